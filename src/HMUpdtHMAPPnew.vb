@@ -165,10 +165,10 @@ Public Class HMUpdtHMAPPnew
     End Sub
 
     Private Sub BindReminders()
-        ' Only reminder statuses already saved on a non-cancelled appointment are offered. The
-        ' combo is a drop-down list, so if this returns no rows the reminder stays empty and the
-        ' reminder check in save stops every save.
+        ' The reminder statuses already saved on a non-cancelled appointment are offered, and the
+        ' default "PENDING" with them, so that the drop-down list can hold it on an empty table.
         Dim dtTable As DataTable = DBFunctions.getdata(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, "select distinct reminder from HMApp where (iscancel is null or iscancel<=0) order by reminder")
+        If dtTable.Select("reminder='PENDING'").Length = 0 Then dtTable.Rows.Add("PENDING")
         reminder.DisplayMember = "reminder"
         reminder.ValueMember = "reminder"
         reminder.DataSource = dtTable.DefaultView

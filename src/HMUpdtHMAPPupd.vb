@@ -129,6 +129,7 @@ Public Class HMUpdtHMAPPupd
     End Sub
     Private Sub BindReminders()
         Dim dtResult As DataTable = getdata(dsnCompType, dsnCompStr, "select distinct reminder from HMApp where (iscancel is null or iscancel<=0) order by reminder")
+        If dtResult.Select("reminder='PENDING'").Length = 0 Then dtResult.Rows.Add("PENDING")
         reminder.DisplayMember = "reminder"
         reminder.ValueMember = "reminder"
         reminder.DataSource = dtResult.DefaultView
