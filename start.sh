@@ -1,6 +1,8 @@
 #!/usr/bin/env bash
 # Starts the appointments board: a local PostgreSQL (standing in for SQL Server), the database
 # from db/schema.sql and the sample data when it is new, the build, and the program under Mono.
+# With no display it runs under Xvfb with the openbox window manager: Mono's SendKeys, which the
+# forms' Enter handling uses, types into the window that a window manager marks active.
 set -euo pipefail
 cd "$(dirname "$0")"
 port=$(bash scripts/pgstart)
@@ -12,4 +14,5 @@ if [ -z "$("${psql[@]}" -tAc "select 1 from pg_database where datname='$db'")" ]
 fi
 dotnet build src -nologo -v q
 exe=src/bin/Debug/net48/MODHMUPDTHMAPP.exe
-if [ -n "${DISPLAY:-}" ]; then mono "$exe"; else xvfb-run -a mono "$exe"; fi
+if [ -n "${DISPLAY:-}" ]; then mono "$exe"
+else xvfb-run -a -s "-screen 0 1920x1080x24" sh -c "openbox & exec mono $exe"; fi

@@ -191,7 +191,7 @@ Public Class HMUpdtHMAPP
 
     End Sub
 
-    Private Sub drname_TextChanged(sender As Object, e As EventArgs) Handles drname.TextChanged
+    Private Sub drname_TextChanged(sender As Object, e As EventArgs) Handles drname.TextChanged, drname.SelectedIndexChanged
         FindGrid.DataSource = Nothing
         FindGrid.Refresh()
         dayname.Text = Format(appdate.Value, "dddd")

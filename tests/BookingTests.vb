@@ -1,0 +1,85 @@
+''' <summary>New Appointment from the board: booking, the time fields and Save's checks.</summary>
+Public Class BookingTests
+    Private ReadOnly mDay As Date = Today.AddDays(2)
+
+    ''' <summary>Opens New Appointment on the board for doctor 1 on mDay.</summary>
+    Private Sub OpenNew(ByVal oBoard As HMUpdtHMAPP)
+        oBoard.drname.SelectedValue = 1
+        oBoard.appdate.Value = mDay
+        oBoard.btnApp.PerformClick()
+    End Sub
+
+    Private Sub Fill(ByVal sMrNo As String, ByVal nHour As Integer, ByVal nMinute As Integer)
+        Dim oNew As HMUpdtHMAPPnew = Open(Of HMUpdtHMAPPnew)()
+        oNew.mrno.Focus()
+        oNew.mrno.Text = sMrNo
+        oNew.patientname.Focus()
+        oNew.apptime.Value = Today.AddHours(nHour).AddMinutes(nMinute)
+    End Sub
+
+    <Fact>
+    Public Sub BookingFromTheBoardStoresTheTimeFieldsAndListsIt()
+        ResetDb()
+        Dim oBoard As New HMUpdtHMAPP
+        Drive(oBoard,
+              Sub() OpenNew(oBoard),
+              Sub()
+                  Dim oNew As HMUpdtHMAPPnew = Open(Of HMUpdtHMAPPnew)()
+                  Assert.Equal("DR. BETA", oNew.drname.Text)
+                  Assert.Equal(mDay, oNew.appdate.Value.Date)
+                  Assert.Equal("PENDING", oNew.reminder.Text)
+                  Fill("1001", 14, 30)
+                  Assert.Equal("ALI RAZA", oNew.patientname.Text)
+                  oNew.cmdSav.PerformClick()
+              End Sub,
+              Sub() oBoard.btnApp.PerformClick(),
+              Sub()
+                  Fill("1002", 9, 5)
+                  Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
+              End Sub,
+              Sub() Assert.Equal(New Object() {2, 1}, oBoard.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("appid").Value).ToArray()))
+        Assert.Empty(Messages)
+        Dim dtRows As DataTable = Rows("select * from hmapp order by appid")
+        Assert.Equal(2, dtRows.Rows.Count)
+        With dtRows.Rows(0)
+            Assert.Equal({"1", "DR. BETA", "ALI RAZA", "1001", "0300111", "042111", "PENDING", "INIT", "tester", "02:30 PM", "14", "30", "PM", "870", "0"},
+                         {.Item("consid"), .Item("drname"), .Item("patientname"), .Item("mrno"), .Item("cell"), .Item("phone"), .Item("reminder"), .Item("fuori"), .Item("userid"), .Item("apptime"), .Item("napptimehr"), .Item("napptimemn"), .Item("napptimeampm"), .Item("apptimen"), .Item("iscancel")}.Select(Function(o) CStr(o)).ToArray())
+            Assert.Equal(mDay, .Item("appdate"))
+            Assert.Equal(Today, .Item("bdate"))
+        End With
+        With dtRows.Rows(1)
+            Assert.Equal({"09:05 AM", "9", "5", "AM", "545"}, {.Item("apptime"), .Item("napptimehr"), .Item("napptimemn"), .Item("napptimeampm"), .Item("apptimen")}.Select(Function(o) CStr(o)).ToArray())
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub NoonKeepsHourTwelve()
+        ResetDb()
+        Dim oBoard As New HMUpdtHMAPP
+        Drive(oBoard,
+              Sub() OpenNew(oBoard),
+              Sub()
+                  Fill("1001", 12, 15)
+                  Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
+              End Sub)
+        With Rows("select * from hmapp").Rows(0)
+            Assert.Equal({"12:15 PM", "12", "15", "PM"}, {.Item("apptime"), .Item("napptimehr"), .Item("napptimemn"), .Item("napptimeampm")}.Select(Function(o) CStr(o)).ToArray())
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesWithoutDoctor()
+        ResetDb()
+        Sql("delete from hmconsultants")
+        Dim oBoard As New HMUpdtHMAPP
+        Drive(oBoard,
+              Sub() OpenNew(oBoard),
+              Sub()
+                  Fill("1001", 10, 0)
+                  Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
+              End Sub,
+              Sub() Assert.True(Open(Of HMUpdtHMAPPnew).Visible))
+        Assert.Equal({"Enter proper Clinic Code, save will not process further"}, Messages.ToArray())
+        Assert.Equal(0, Rows("select * from hmapp").Rows.Count)
+    End Sub
+End Class
