@@ -12,6 +12,8 @@ Public Module Harness
     Private mCreated As Boolean
     ''' <summary>The text of every message box that the driver answered.</summary>
     Public Messages As New List(Of String)
+    ''' <summary>How many forms the driver had to close after the last step.</summary>
+    Public LeftOpen As Integer
     ''' <summary>How the driver answers the message boxes.</summary>
     Public Answer As DialogResult = DialogResult.Yes
 
@@ -82,7 +84,9 @@ Public Module Harness
         Dim oSteps As New Queue(Of Action)(aSteps)
         Dim oError As Exception = Nothing
         Dim bPosted As Boolean = False
+        Dim bClosing As Boolean = False
         Dim dLimit As Date = Now.AddSeconds(60)
+        LeftOpen = 0
         Dim oTimer As New Timer With {.Interval = 150}
         Dim oFail As Threading.ThreadExceptionEventHandler = Sub(s, e) If oError Is Nothing Then oError = e.Exception
         AddHandler Application.ThreadException, oFail
@@ -92,9 +96,11 @@ Public Module Harness
                 If oBox IsNot Nothing Then
                     Messages.Add(oBox.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(oBox))
                     oBox.DialogResult = Answer
+                ElseIf bClosing Then
                 ElseIf oError IsNot Nothing OrElse oSteps.Count = 0 OrElse Now > dLimit Then
                     If oError Is Nothing AndAlso oSteps.Count > 0 Then oError = New TimeoutException("steps left: " & oSteps.Count)
-                    oTimer.Stop()
+                    bClosing = True
+                    LeftOpen = Application.OpenForms.Count
                     For Each oOpen As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                         oOpen.Close()
                     Next
@@ -118,6 +124,7 @@ Public Module Harness
             oTimer.Dispose()
             RemoveHandler Application.ThreadException, oFail
         End Try
+        If oError Is Nothing AndAlso oSteps.Count > 0 Then oError = New Exception("the form closed with steps left: " & oSteps.Count)
         If oError IsNot Nothing Then Throw New Exception(oError.Message, oError)
     End Sub
 End Module
