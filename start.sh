@@ -15,4 +15,4 @@ fi
 dotnet build src -nologo -v q
 exe=src/bin/Debug/net48/MODHMUPDTHMAPP.exe
 if [ -n "${DISPLAY:-}" ]; then mono "$exe"
-else xvfb-run -a -s "-screen 0 1920x1080x24" sh -c "openbox & exec mono $exe"; fi
+else xvfb-run -a -s "-screen 0 1920x1080x24" sh -c "openbox >/dev/null 2>&1 & exec mono $exe"; fi

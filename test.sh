@@ -6,4 +6,4 @@ cd "$(dirname "$0")"
 bash scripts/pgstart >/dev/null
 run="dotnet test tests --blame-hang-timeout 5m"
 if [ -n "${DISPLAY:-}" ]; then $run
-else xvfb-run -a -s "-screen 0 1920x1080x24" sh -c "openbox & exec $run"; fi
+else xvfb-run -a -s "-screen 0 1920x1080x24" sh -c "openbox >/dev/null 2>&1 & exec $run"; fi

@@ -2,10 +2,6 @@
 Public Class BoardTests
     Private ReadOnly mDay As Date = Today.AddDays(3)
 
-    Private Function GridIds(ByVal oBoard As HMUpdtHMAPP) As Object()
-        Return oBoard.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("appid").Value).ToArray()
-    End Function
-
     <Fact>
     Public Sub GetDetailListsLiveAppointmentsInTimeOrderWithTotals()
         ResetDb()
@@ -23,16 +19,16 @@ Public Class BoardTests
                   oBoard.drname.SelectedValue = 1
                   oBoard.appdate.Value = mDay
                   oBoard.btnGetDetail.PerformClick()
-                  Assert.Equal(New Object() {2, 1}, GridIds(oBoard))
+                  Assert.Equal({"2", "1"}, Listed(oBoard.FindGrid, "appid"))
                   Assert.Equal({"2", "0", "2"}, {oBoard.tpatients.Text, oBoard.tbooked.Text, oBoard.tvacant.Text})
                   ' Another doctor clears the list until Get Detail; another date lists at once.
                   oBoard.drname.SelectedValue = 2
-                  Assert.Empty(GridIds(oBoard))
+                  Assert.Empty(Listed(oBoard.FindGrid, "appid"))
                   oBoard.btnGetDetail.PerformClick()
-                  Assert.Equal(New Object() {4}, GridIds(oBoard))
+                  Assert.Equal({"4"}, Listed(oBoard.FindGrid, "appid"))
                   oBoard.drname.SelectedValue = 1
                   oBoard.appdate.Value = mDay.AddDays(1)
-                  Assert.Equal(New Object() {5}, GridIds(oBoard))
+                  Assert.Equal({"5"}, Listed(oBoard.FindGrid, "appid"))
                   oBoard.appdate.Value = mDay.AddDays(2)
                   Assert.Equal({"0", "0", "0"}, {oBoard.tpatients.Text, oBoard.tbooked.Text, oBoard.tvacant.Text})
               End Sub)
@@ -64,14 +60,14 @@ Public Class BoardTests
               End Sub,
               Sub()
                   Dim oFind As HMFindApp = Open(Of HMFindApp)()
-                  Assert.Equal(New Object() {2}, oFind.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("appid").Value).ToArray())
+                  Assert.Equal({"2"}, Listed(oFind.FindGrid, "appid"))
                   CallMember(oFind.FindGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
               End Sub,
               Sub()
                   Assert.Equal(2, sfindappid)
                   Assert.Equal("DR. BETA", oBoard.drname.Text)
                   Assert.Equal(mDay, oBoard.appdate.Value.Date)
-                  Assert.Equal(New Object() {2}, GridIds(oBoard))
+                  Assert.Equal({"2"}, Listed(oBoard.FindGrid, "appid"))
               End Sub)
     End Sub
 

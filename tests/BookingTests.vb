@@ -37,7 +37,7 @@ Public Class BookingTests
                   Fill("1002", 9, 5)
                   Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
               End Sub,
-              Sub() Assert.Equal(New Object() {2, 1}, oBoard.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("appid").Value).ToArray()))
+              Sub() Assert.Equal({"2", "1"}, Listed(oBoard.FindGrid, "appid")))
         Assert.Empty(Messages)
         Dim dtRows As DataTable = Rows("select * from hmapp order by appid")
         Assert.Equal(2, dtRows.Rows.Count)

@@ -7,10 +7,6 @@ Public Class DialogTests
         CallMember(oBoard.FindGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
     End Sub
 
-    Private Function Listed(ByVal oBoard As HMUpdtHMAPP, ByVal sColumn As String) As String()
-        Return oBoard.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(sColumn).Value)).ToArray()
-    End Function
-
     <Fact>
     Public Sub PatientHelpAndLookupFillThePatient()
         ResetDb()
@@ -24,7 +20,7 @@ Public Class DialogTests
               End Sub,
               Sub()
                   Dim oHelp As HMFindApp = Open(Of HMFindApp)()
-                  Assert.Equal({"ALI RAZA", "SARA NOOR"}, oHelp.FindGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("patientname").Value)).ToArray())
+                  Assert.Equal({"ALI RAZA", "SARA NOOR"}, Listed(oHelp.FindGrid, "patientname"))
                   oHelp.txtFind.Text = "0300222"
                   oHelp.txtFind.Focus()
                   SendKeys.Send("{ENTER}")
@@ -76,7 +72,7 @@ Public Class DialogTests
                   oUpd.apptime.Value = Today.AddHours(11).AddMinutes(30)
                   oUpd.cmdSav.PerformClick()
               End Sub,
-              Sub() Assert.Equal({"SARA NOOR", "11:30 AM", "SECOND VISIT"}, {Listed(oBoard, "patientname")(0), Listed(oBoard, "apptime")(0), Listed(oBoard, "remarks")(0)}))
+              Sub() Assert.Equal({"SARA NOOR", "11:30 AM", "SECOND VISIT"}, {Listed(oBoard.FindGrid, "patientname")(0), Listed(oBoard.FindGrid, "apptime")(0), Listed(oBoard.FindGrid, "remarks")(0)}))
         Assert.Equal("690", CStr(Rows("select apptimen from hmapp where appid=1").Rows(0)(0)))
     End Sub
 
@@ -94,14 +90,14 @@ Public Class DialogTests
               End Sub,
               Sub()
                   Assert.Empty(Application.OpenForms.OfType(Of HMUpdtHMAPPupd))
-                  Assert.Equal({"1", "2"}, Listed(oBoard, "appid"))
+                  Assert.Equal({"1", "2"}, Listed(oBoard.FindGrid, "appid"))
                   Answer = DialogResult.Yes
                   CallMember(oBoard.FindGrid, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 0))
               End Sub,
               Sub() Open(Of HMUpdtHMAPPupd).cmdDel.PerformClick(),
               Sub()
                   Assert.Empty(Application.OpenForms.OfType(Of HMUpdtHMAPPupd))
-                  Assert.Equal({"2"}, Listed(oBoard, "appid"))
+                  Assert.Equal({"2"}, Listed(oBoard.FindGrid, "appid"))
               End Sub)
         Assert.Equal({"Are You Sure, Delete this Appointment ?", "Are You Sure, Delete this Appointment ?", "Appointment Cancelled Seccessfully!"}, Messages.ToArray())
         Assert.Equal("1", CStr(Rows("select iscancel from hmapp where appid=1").Rows(0)(0)))

@@ -64,6 +64,11 @@ Public Module Harness
         Return getdata(dsnCompType, dsnCompStr, sQuery)
     End Function
 
+    ''' <summary>A column of a grid's rows, as text.</summary>
+    Public Function Listed(ByVal oGrid As DataGridView, ByVal sColumn As String) As String()
+        Return oGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(sColumn).Value)).ToArray()
+    End Function
+
     ''' <summary>The last open form of a type: a dialog that a step opened.</summary>
     Public Function Open(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Last()
