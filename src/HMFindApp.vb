@@ -42,7 +42,7 @@ Public Class HMFindApp
             mQuery = "select appid,appdate,apptime,drname,patientname,mrno,cell from hmapp where (iscancel is null or iscancel<=0) "
         End If
         mQuery = mQuery & "and (upper(patientname) like @p0 or cast(mrno as varchar(20)) like @p0 or cell like @p0) "
-        mQuery = mQuery & IIf(mHelpName = "mrno", "order by patientname", "order by appdate desc,apptimen")
+        mQuery = mQuery & IIf(mHelpName = "mrno", "order by patientname", "order by appdate desc,napptimeampm,napptimehr,napptimemn")
         FindGrid.DataSource = getdata(dsnCompType, dsnCompStr, mQuery, "%" & UCase(Trim(txtFind.Text)) & "%").DefaultView
     End Sub
 
