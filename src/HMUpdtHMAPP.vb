@@ -140,11 +140,11 @@ Public Class HMUpdtHMAPP
         ' With no rows, the count is 0.
         tpatients.Text = dtTable.Compute("count(MRNo)", "")
         tvacant.Text = 0
-        tbooked.Text = 0
+        tbooked.Text = dtTable.Compute("count(MRNo)", "patientname<>''")
         Dim sno As Integer = 0
 
-        ' tbooked is always 0 here, so vacant equals the patient count. For example, 7 rows give 7
-        ' patients, 0 booked and 7 vacant.
+        ' Booked counts the rows with a patient, and vacant the rest. For example, 7 rows of which
+        ' 5 name a patient give 7 patients, 5 booked and 2 vacant.
         tvacant.Text = Val(tpatients.Text) - Val(tbooked.Text)
         On Error GoTo 0
     End Sub

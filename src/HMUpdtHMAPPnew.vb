@@ -393,6 +393,8 @@ Public Class HMUpdtHMAPPnew
         ' Cancel acts only in browse mode on a loaded appointment id greater than 0.
         If AddMode = vbEmpty Then
             sIsErrors = 0
+            ' A count left by an earlier save's checks does not stop the cancel.
+            misErrors = vbEmpty
 
             If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
                 lAnswer = MsgBox("Invalid  Appointment Id!", , "WARNING") : sIsErrors = sIsErrors + 1
@@ -483,6 +485,8 @@ Public Class HMUpdtHMAPPnew
             sErrMessage = DBFunctions.Exec_SQL(dsnCompType, dsnCompStr, mQuery)
 
             If Len(Trim(sErrMessage)) > 0 Then
+                ' The number was not taken, so the next save asks for a new one.
+                appid.Text = "**NEW**"
                 MsgBox(sErrMessage)
                 Exit Sub
             End If
@@ -498,10 +502,11 @@ Public Class HMUpdtHMAPPnew
 
 
         ' Hour is turned to 24-hour form for napptimehr. Example: "02:30 PM" stores 14 and 30.
-        ' "12:xx PM" keeps 12.
+        ' "12:xx PM" keeps 12 and "12:xx AM" stores 0.
         If UCase(lampm) = "PM" And lhr < 12 Then
             lhr = lhr + 12
         End If
+        If UCase(lampm) = "AM" And lhr = 12 Then lhr = 0
 
         If Len(Trim(sErrMessage)) <= 0 Then
 
@@ -534,13 +539,15 @@ Public Class HMUpdtHMAPPnew
 
         ' apptimen is minutes from midnight, read back from the apptime text just stored by the
         ' update above, so this must run after it. The text must keep the "hh:mm tt" layout: hour
-        ' at 1-2, minutes at 4-5, AM/PM at 7-8. Example: "09:15 AM" gives 9*60+15 = 555.
-        mQuery = "update hmapp set apptimen = (cast(left(apptime,2) as int)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='AM' and appid=" & Val(appid.Text) & " "
+        ' at 1-2, minutes at 4-5, AM/PM at 7-8. Hour 12 counts as 0. Example: "09:15 AM" gives
+        ' 9*60+15 = 555, and "12:05 AM" gives 5.
+        mQuery = "update hmapp set apptimen = ((cast(left(apptime,2) as int)%12)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='AM' and appid=" & Val(appid.Text) & " "
         sErrMessage = DBFunctions.Exec_SQL(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
-        ' PM rows add 720 for the half day. Example: "02:30 PM" gives 720+120+30 = 870.
+        ' PM rows add 720 for the half day. Example: "02:30 PM" gives 720+120+30 = 870, and
+        ' "12:30 PM" gives 720+0+30 = 750.
         ' sErrMessage now holds this update's result, and that result decides the report-or-close
         ' branch below.
-        mQuery = "update hmapp set apptimen = 720+(cast(left(apptime,2) as int)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='PM' and appid=" & Val(appid.Text) & " "
+        mQuery = "update hmapp set apptimen = 720+((cast(left(apptime,2) as int)%12)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='PM' and appid=" & Val(appid.Text) & " "
         sErrMessage = DBFunctions.Exec_SQL(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
 
 

@@ -304,6 +304,7 @@ Public Class HMUpdtHMAPPupd
         If AddMode = VariantType.Empty Then
             Dim mAnswer As VariantType
             sIsErrors = 0
+            misErrors = VariantType.Empty
             If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
                 mAnswer = MsgBox("Invalid  Appointment Id!", 0, "WARNING")
                 sIsErrors = sIsErrors + 1
@@ -382,6 +383,8 @@ Public Class HMUpdtHMAPPupd
             mQuery = mQuery & ") "
             sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
             If Len(Trim(sErrMessage)) > 0 Then
+                ' The number was not taken, so the next save asks for a new one.
+                appid.Text = "**NEW**"
                 MsgBox(sErrMessage)
                 Exit Sub
             End If
@@ -405,6 +408,7 @@ Public Class HMUpdtHMAPPupd
         If UCase(napptimeampm) = "PM" And napptimehr < 12 Then
             napptimehr = napptimehr + 12
         End If
+        If UCase(napptimeampm) = "AM" And napptimehr = 12 Then napptimehr = 0
 
         If Len(Trim(sErrMessage)) <= 0 Then
             mQuery = "Update hmapp Set "
@@ -436,10 +440,10 @@ Public Class HMUpdtHMAPPupd
             End If
         End If
 
-        mQuery = "update hmapp set apptimen = (cast(left(apptime,2) as int)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='AM' and appid=" & Val(appid.Text) & " "
+        mQuery = "update hmapp set apptimen = ((cast(left(apptime,2) as int)%12)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='AM' and appid=" & Val(appid.Text) & " "
         sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
 
-        mQuery = "update hmapp set apptimen = 720+(cast(left(apptime,2) as int)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='PM' and appid=" & Val(appid.Text) & " "
+        mQuery = "update hmapp set apptimen = 720+((cast(left(apptime,2) as int)%12)*60)+(cast(substring(apptime,4,2) as int)) where substring(apptime,7,2)='PM' and appid=" & Val(appid.Text) & " "
         sErrMessage = Exec_SQL(dsnCompType, dsnCompStr, mQuery)
         If Len(Trim(sErrMessage)) > 0 Then
             misErrors = misErrors + 1
@@ -514,6 +518,7 @@ Public Class HMUpdtHMAPPupd
 
     Private Sub cmdDel_Click_1(sender As Object, e As EventArgs) Handles cmdDel.Click
         sIsErrors = 0
+        misErrors = VariantType.Empty
         Dim mAnswer As VariantType
         If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
             mAnswer = MsgBox("Invalid  Appointment Id!", 0, "WARNING")

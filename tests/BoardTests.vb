@@ -10,6 +10,8 @@ Public Class BoardTests
         Book(3, 1, mDay, "11:00 AM", 1001, "CANCELLED ONE", 1)
         Book(4, 2, mDay, "10:00 AM", 1002, "OTHER DOCTOR")
         Book(5, 1, mDay.AddDays(1), "10:00 AM", 1002, "OTHER DAY")
+        ' A slot with no patient counts among the patients but is not booked.
+        Book(6, 1, mDay, "12:00 PM", 0, "")
         Dim oBoard As New HMUpdtHMAPP
         Drive(oBoard,
               Sub()
@@ -19,8 +21,8 @@ Public Class BoardTests
                   oBoard.drname.SelectedValue = 1
                   oBoard.appdate.Value = mDay
                   oBoard.btnGetDetail.PerformClick()
-                  Assert.Equal({"2", "1"}, Listed(oBoard.FindGrid, "appid"))
-                  Assert.Equal({"2", "0", "2"}, {oBoard.tpatients.Text, oBoard.tbooked.Text, oBoard.tvacant.Text})
+                  Assert.Equal({"2", "6", "1"}, Listed(oBoard.FindGrid, "appid"))
+                  Assert.Equal({"3", "2", "1"}, {oBoard.tpatients.Text, oBoard.tbooked.Text, oBoard.tvacant.Text})
                   ' Another doctor clears the list until Get Detail; another date lists at once.
                   oBoard.drname.SelectedValue = 2
                   Assert.Empty(Listed(oBoard.FindGrid, "appid"))

@@ -53,7 +53,7 @@ Public Class BookingTests
     End Sub
 
     <Fact>
-    Public Sub NoonKeepsHourTwelve()
+    Public Sub NoonKeepsHourTwelveAndMidnightCountsFromZero()
         ResetDb()
         Dim oBoard As New HMUpdtHMAPP
         Drive(oBoard,
@@ -61,10 +61,51 @@ Public Class BookingTests
               Sub()
                   Fill("1001", 12, 15)
                   Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
+              End Sub,
+              Sub() oBoard.btnApp.PerformClick(),
+              Sub()
+                  Fill("1002", 0, 5)
+                  Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
               End Sub)
-        With Rows("select * from hmapp").Rows(0)
-            Assert.Equal({"12:15 PM", "12", "15", "PM"}, {.Item("apptime"), .Item("napptimehr"), .Item("napptimemn"), .Item("napptimeampm")}.Select(Function(o) CStr(o)).ToArray())
+        Dim dtRows As DataTable = Rows("select * from hmapp order by appid")
+        With dtRows.Rows(0)
+            Assert.Equal({"12:15 PM", "12", "15", "PM", "735"}, {.Item("apptime"), .Item("napptimehr"), .Item("napptimemn"), .Item("napptimeampm"), .Item("apptimen")}.Select(Function(o) CStr(o)).ToArray())
         End With
+        Assert.Equal({"12:05 AM", "5"}, {CStr(dtRows.Rows(1)("apptime")), CStr(dtRows.Rows(1)("apptimen"))})
+    End Sub
+
+    <Fact>
+    Public Sub ResaveAfterAnotherUserTookTheNumberBooksTheNextOne()
+        ResetDb()
+        Book(1, 1, mDay, "09:00 AM", 1002, "SARA NOOR")
+        Dim oBoard As New HMUpdtHMAPP
+        Using oOther As Common.DbConnection = Common.DbProviderFactories.GetFactory(dsnCompType).CreateConnection()
+            Drive(oBoard,
+                  Sub() OpenNew(oBoard),
+                  Sub()
+                      ' Another user books number 2 and commits while this save's insert of 2 waits.
+                      oOther.ConnectionString = dsnCompStr
+                      oOther.Open()
+                      Dim oTrans As Common.DbTransaction = oOther.BeginTransaction()
+                      Dim oCmd As Common.DbCommand = oOther.CreateCommand()
+                      oCmd.Transaction = oTrans
+                      oCmd.CommandText = "insert into hmapp (appid, patientname) values (2, 'OTHER USER')"
+                      oCmd.ExecuteNonQuery()
+                      Threading.Tasks.Task.Run(Sub()
+                                                   For i As Integer = 1 To 200
+                                                       If Rows("select 1 from pg_stat_activity where wait_event_type='Lock' and datname=current_database()").Rows.Count > 0 Then Exit For
+                                                       Threading.Thread.Sleep(50)
+                                                   Next
+                                                   oTrans.Commit()
+                                               End Sub)
+                      Fill("1001", 10, 0)
+                      Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick()
+                  End Sub,
+                  Sub() Open(Of HMUpdtHMAPPnew).cmdSav.PerformClick(),
+                  Sub() Assert.Equal({"1", "3"}, Listed(oBoard.FindGrid, "appid")))
+        End Using
+        Assert.Contains("duplicate key", Assert.Single(Messages))
+        Assert.Equal({"SARA NOOR", "OTHER USER", "ALI RAZA"}, Rows("select patientname from hmapp order by appid").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
     <Fact>

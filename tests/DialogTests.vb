@@ -69,11 +69,11 @@ Public Class DialogTests
                   Dim oUpd As HMUpdtHMAPPupd = Open(Of HMUpdtHMAPPupd)()
                   oUpd.remarks.Focus()
                   oUpd.remarks.Text = "SECOND VISIT"
-                  oUpd.apptime.Value = Today.AddHours(11).AddMinutes(30)
+                  oUpd.apptime.Value = Today.AddHours(12).AddMinutes(30)
                   oUpd.cmdSav.PerformClick()
               End Sub,
-              Sub() Assert.Equal({"SARA NOOR", "11:30 AM", "SECOND VISIT"}, {Listed(oBoard.FindGrid, "patientname")(0), Listed(oBoard.FindGrid, "apptime")(0), Listed(oBoard.FindGrid, "remarks")(0)}))
-        Assert.Equal("690", CStr(Rows("select apptimen from hmapp where appid=1").Rows(0)(0)))
+              Sub() Assert.Equal({"SARA NOOR", "12:30 PM", "SECOND VISIT"}, {Listed(oBoard.FindGrid, "patientname")(0), Listed(oBoard.FindGrid, "apptime")(0), Listed(oBoard.FindGrid, "remarks")(0)}))
+        Assert.Equal("750", CStr(Rows("select apptimen from hmapp where appid=1").Rows(0)(0)))
     End Sub
 
     <Fact>
