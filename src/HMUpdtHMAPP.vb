@@ -59,7 +59,7 @@ Public Class HMUpdtHMAPP
         Return False
 
     End Function
-    Private Sub POUpdtPUR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HMUpdtHMAPP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         AlowAdd = True
         AlowEdt = True
@@ -153,7 +153,7 @@ Public Class HMUpdtHMAPP
 
     End Sub
 
-    Private Sub FindNow_Click_1(sender As Object, e As EventArgs) Handles btnGetDetail.Click
+    Private Sub btnGetDetail_Click(sender As Object, e As EventArgs) Handles btnGetDetail.Click
         dayname.Text = Format(appdate.Value, "dddd")
         RefrTemplate()
     End Sub
@@ -214,7 +214,7 @@ Public Class HMUpdtHMAPP
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnApp.Click
+    Private Sub btnApp_Click(sender As Object, e As EventArgs) Handles btnApp.Click
 
         ' These values are set before the dialog opens. The grid reloads after it closes, whether
         ' or not anything was saved.

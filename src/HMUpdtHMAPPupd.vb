@@ -63,7 +63,7 @@ Public Class HMUpdtHMAPPupd
                 Return MyBase.ProcessCmdKey(msg, keyData)
         End Select
     End Function
-    Private Sub POUpdtPUR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HMUpdtHMAPPupd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         AlowAdd = True
         AlowEdt = True
@@ -467,17 +467,17 @@ Public Class HMUpdtHMAPPupd
     Private Sub cmdext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExt.Click
         Me.Close()
     End Sub
-    Private Sub h_patcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles h_mrno.Click
+    Private Sub h_mrno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles h_mrno.Click
         mrno.Text = HelpShow("mrno", Me.Name, mrno.Text, "mrno", "")
         mrno.Focus()
     End Sub
-    Private Sub patcode_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles mrno.KeyDown
+    Private Sub mrno_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles mrno.KeyDown
         If e.KeyCode = Keys.F2 Then
             mrno.Text = HelpShow("mrno", Me.Name, mrno.Text, "mrno", "")
             mrno.Focus()
         End If
     End Sub
-    Private Sub patcode_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mrno.LostFocus
+    Private Sub mrno_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles mrno.LostFocus
 
         If Val(mrno.Text) <= 0 Then Exit Sub
 
