@@ -42,7 +42,7 @@ Public Class HMUpdtHMAPP
         Dim keyCode As Keys = CType(msg.WParam.ToInt32(), Keys)
         Select Case keyCode
             Case Keys.Enter
-                Select Case Me.ActiveControl.GetType().Name.Trim.ToString.ToUpper
+                Select Case Me.ActiveControl.GetType().Name.Trim.ToUpper
 
                     Case "NumericUpDown".ToUpper, "TextBox".ToUpper, "RadioButton".ToUpper, "DateTimePicker".ToUpper, "ComboBox".ToUpper, "Checkbox".ToUpper, "TabControl".ToUpper
                         SendKeys.Send("{tab}")
@@ -141,7 +141,6 @@ Public Class HMUpdtHMAPP
         tpatients.Text = dtTable.Compute("count(MRNo)", "")
         tvacant.Text = 0
         tbooked.Text = dtTable.Compute("count(MRNo)", "patientname<>''")
-        Dim sno As Integer = 0
 
         ' Booked counts the rows with a patient, and vacant the rest. For example, 7 rows of which
         ' 5 name a patient give 7 patients, 5 booked and 2 vacant.

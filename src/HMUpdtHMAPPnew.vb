@@ -45,7 +45,7 @@ Public Class HMUpdtHMAPPnew
 
             Case System.Windows.Forms.Keys.Enter
 
-                Dim ctlType As String = Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Dim ctlType As String = Me.ActiveControl.GetType.Name.Trim.ToUpper
 
                 If ctlType = "NumericUpDown".ToUpper Then
                     ' For the listed control types, Enter moves on like Tab. Returning True stops
@@ -102,7 +102,7 @@ Public Class HMUpdtHMAPPnew
         ' mode with appid 0, so that save takes the new-row path.
         If DLLModule.sFindMRNo = 0 Then
             Call InitReco()
-            appid.Text = CStr(0)
+            appid.Text = "0"
             Me.AddMode = vbNull
             CurRec = vbEmpty
             ActiForm()
@@ -205,7 +205,7 @@ Public Class HMUpdtHMAPPnew
             fuori.Text = "INIT"
             remarks.Text = ""
             reminder.Text = "PENDING"
-            mrno.Text = CStr(0)
+            mrno.Text = "0"
 
             patientname.Text = ""
             cell.Text = ""
@@ -245,7 +245,7 @@ Public Class HMUpdtHMAPPnew
                         End If
 
                         If IsDBNull(dttest.Rows(0).Item("mrno")) Then
-                            mrno.Text = CStr(0)
+                            mrno.Text = "0"
                         Else
                             mrno.Text = Trim(dttest.Rows(0).Item("mrno"))
                         End If
@@ -373,12 +373,11 @@ Public Class HMUpdtHMAPPnew
     End Sub
 
     Private Sub cmdEdt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim lAnswer As VariantType
         If AddMode = vbEmpty Then
             sIsErrors = 0
 
             If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
-                lAnswer = MsgBox("Invalid  Appointment Id!", , "WARNING") : sIsErrors = sIsErrors + 1
+                MsgBox("Invalid  Appointment Id!", , "WARNING") : sIsErrors = sIsErrors + 1
             End If
 
             If sIsErrors > 0 Then Exit Sub
@@ -401,8 +400,6 @@ Public Class HMUpdtHMAPPnew
             End If
 
             If sIsErrors > 0 Then Exit Sub
-
-            Dim ldate As Date = bdate.Value
 
             If misErrors > 0 Then Exit Sub
 
@@ -438,30 +435,23 @@ Public Class HMUpdtHMAPPnew
     End Sub
 
     Private Sub cmdsav_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSav.Click
-        Dim lAnswer1, lAnswer2, lAnswer3, lAnswer4 As VariantType
-
         ' A record without a user id takes the signed-in user's id.
         If Len(Trim(userid.Text)) <= 0 Then
             userid.Text = sUserId
         End If
 
         misErrors = vbEmpty
-        If misErrors <= 0 And (IsDBNull(bdate.Value)) Then lAnswer1 = MsgBox("Date not properly entered!", , "WARNING") : misErrors = misErrors + 1
-        If misErrors <= 0 And Len(Trim(drname.Text)) <= 0 Then lAnswer2 = MsgBox("Enter proper Clinic Code, save will not process further", , "WARNING") : misErrors = misErrors + 1
+        If misErrors <= 0 And (IsDBNull(bdate.Value)) Then MsgBox("Date not properly entered!", , "WARNING") : misErrors = misErrors + 1
+        If misErrors <= 0 And Len(Trim(drname.Text)) <= 0 Then MsgBox("Enter proper Clinic Code, save will not process further", , "WARNING") : misErrors = misErrors + 1
         ' Val reads only the leading hour digits. Example: "02:30 PM" gives 2.
-        If misErrors <= 0 And Val(apptime.Text) <= 0 Then lAnswer3 = MsgBox("Please select proper Appointment Time", , "WARNING") : misErrors = misErrors + 1
-        If misErrors <= 0 And Len(Trim(reminder.Text)) <= 0 Then lAnswer4 = MsgBox("Invalid Reminder Status, Please select it properly", , "WARNING") : misErrors = misErrors + 1
+        If misErrors <= 0 And Val(apptime.Text) <= 0 Then MsgBox("Please select proper Appointment Time", , "WARNING") : misErrors = misErrors + 1
+        If misErrors <= 0 And Len(Trim(reminder.Text)) <= 0 Then MsgBox("Invalid Reminder Status, Please select it properly", , "WARNING") : misErrors = misErrors + 1
 
 
         If misErrors > 0 Then Exit Sub
 
-        Dim ldate As Date = bdate.Value
-        If misErrors > 0 Then Exit Sub
         txtMessage.Text = ""
         misErrors = vbEmpty : sErrMessage = ""
-
-        Dim lastappdate As Date = appdate.Value
-        Dim missdate As Date = bdate.Value
 
         ' Apostrophes are removed from the name, and from fuori below. The other text fields
         ' double them instead to keep the SQL literal intact.
@@ -511,7 +501,7 @@ Public Class HMUpdtHMAPPnew
         If Len(Trim(sErrMessage)) <= 0 Then
 
             mQuery = "Update hmapp Set "
-            mQuery = mQuery & "bdate='" + Format(bdate.Value, sDtQuery).ToString + "',"
+            mQuery = mQuery & "bdate='" + Format(bdate.Value, sDtQuery) + "',"
             mQuery = mQuery & "patientname='" + Trim(Replace(patientname.Text, "'", "")) + "',"
             mQuery = mQuery & "mrno=" & Val(mrno.Text) & ","
             mQuery = mQuery & "consid=" & Val(drname.SelectedValue) & ","
@@ -522,7 +512,7 @@ Public Class HMUpdtHMAPPnew
             mQuery = mQuery & "remarks='" & Replace(remarks.Text, "'", "''") & "',"
             mQuery = mQuery & "reminder='" & Replace(Trim(UCase(reminder.Text)), "'", "''") & "',"
             mQuery = mQuery & "userid='" + Replace(Trim(userid.Text), "'", "''") + "',"
-            mQuery = mQuery & "appdate='" + Format(appdate.Value, sDtQuery).ToString + "',"
+            mQuery = mQuery & "appdate='" + Format(appdate.Value, sDtQuery) + "',"
             mQuery = mQuery & "apptime='" + lapptime + "',"
             mQuery = mQuery & "napptimehr=" + CStr(lhr) + ","
             mQuery = mQuery & "napptimemn=" + CStr(lmn) + ","

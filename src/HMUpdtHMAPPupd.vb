@@ -30,10 +30,9 @@ Public Class HMUpdtHMAPPupd
         Dim command As Keys = CType(msg.WParam.ToInt32(), Keys)
         Dim mcontrolname As String
         Select Case command
-            Case CType( _
-            Keys.Enter, Keys)
+            Case Keys.Enter
 
-                mcontrolname = Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                mcontrolname = Me.ActiveControl.GetType.Name.Trim.ToUpper
                 If mcontrolname = "NumericUpDown".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
@@ -292,7 +291,7 @@ Public Class HMUpdtHMAPPupd
         If AddMode = VariantType.Empty Then
             sIsErrors = 0
             If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
-                MsgBox("Invalid  Appointment Id!", 0, "WARNING")
+                MsgBox("Invalid  Appointment Id!", , "WARNING")
                 sIsErrors = sIsErrors + 1
             End If
             If sIsErrors > 0 Then Exit Sub
@@ -306,11 +305,10 @@ Public Class HMUpdtHMAPPupd
             sIsErrors = 0
             misErrors = VariantType.Empty
             If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
-                mAnswer = MsgBox("Invalid  Appointment Id!", 0, "WARNING")
+                mAnswer = MsgBox("Invalid  Appointment Id!", , "WARNING")
                 sIsErrors = sIsErrors + 1
             End If
             If sIsErrors > 0 Then Exit Sub
-            Dim mtrdate As Date = bdate.Value
             If misErrors > 0 Then Exit Sub
             mAnswer = MsgBox("Are You Sure, Cancel this Appointment ?", MsgBoxStyle.YesNo, "Question")
             If mAnswer = MsgBoxResult.Yes Then
@@ -344,31 +342,26 @@ Public Class HMUpdtHMAPPupd
         If Len(Trim(userid.Text)) <= 0 Then userid.Text = sUserId
         misErrors = VariantType.Empty
         If misErrors <= 0 And IsDBNull(bdate.Value) Then
-            MsgBox("Date not properly entered!", 0, "WARNING")
+            MsgBox("Date not properly entered!", , "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(drname.Text)) <= 0 Then
-            MsgBox("Enter proper Clinic Code, save will not process further", 0, "WARNING")
+            MsgBox("Enter proper Clinic Code, save will not process further", , "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Val(apptime.Text) <= 0 Then
-            MsgBox("Please select proper Appointment Time", 0, "WARNING")
+            MsgBox("Please select proper Appointment Time", , "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(reminder.Text)) <= 0 Then
-            MsgBox("Invalid Reminder Status, Please select it properly", 0, "WARNING")
+            MsgBox("Invalid Reminder Status, Please select it properly", , "WARNING")
             misErrors = misErrors + 1
         End If
 
-        If misErrors > 0 Then Exit Sub
-        Dim mxc As Date = bdate.Value
         If misErrors > 0 Then Exit Sub
         txtMessage.Text = ""
         misErrors = VariantType.Empty
         sErrMessage = ""
-
-        Dim mdate As Date = appdate.Value
-        Dim mtrdate As Date = bdate.Value
 
         If Len(Trim(fuori.Text)) <= 0 Then fuori.Text = "INIT"
 
@@ -413,7 +406,7 @@ Public Class HMUpdtHMAPPupd
         If Len(Trim(sErrMessage)) <= 0 Then
             mQuery = "Update hmapp Set "
 
-            mQuery = mQuery & "bdate='" & Format(bdate.Value, sDtQuery).ToString & "',"
+            mQuery = mQuery & "bdate='" & Format(bdate.Value, sDtQuery) & "',"
             mQuery = mQuery & "patientname='" & Trim(Replace(patientname.Text, "'", "")) & "',"
             mQuery = mQuery & "mrno=" & Val(mrno.Text) & ","
             mQuery = mQuery & "consid=" & Val(drname.SelectedValue) & ","
@@ -426,7 +419,7 @@ Public Class HMUpdtHMAPPupd
             mQuery = mQuery & "reminder='" & Replace(Trim(UCase(reminder.Text)), "'", "''") & "',"
 
             mQuery = mQuery & "userid='" & Replace(Trim(userid.Text), "'", "''") & "',"
-            mQuery = mQuery & "appdate='" & Format(appdate.Value, sDtQuery).ToString & "',"
+            mQuery = mQuery & "appdate='" & Format(appdate.Value, sDtQuery) & "',"
             mQuery = mQuery & "apptime='" & mapptime & "',"
 
             mQuery = mQuery & "napptimehr=" & napptimehr & ","
@@ -521,11 +514,10 @@ Public Class HMUpdtHMAPPupd
         misErrors = VariantType.Empty
         Dim mAnswer As VariantType
         If sIsErrors <= 0 And Val(appid.Text) <= 0 Then
-            mAnswer = MsgBox("Invalid  Appointment Id!", 0, "WARNING")
+            mAnswer = MsgBox("Invalid  Appointment Id!", , "WARNING")
             sIsErrors = sIsErrors + 1
         End If
         If sIsErrors > 0 Then Exit Sub
-        Dim mtrdate As Date = bdate.Value
         If misErrors > 0 Then Exit Sub
         mAnswer = MsgBox("Are You Sure, Delete this Appointment ?", MsgBoxStyle.YesNo, "Question")
         If mAnswer = MsgBoxResult.Yes Then
